@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Text
-Imports naniCom
+Imports ellenixCom
 
 Public Class FormChild
 
