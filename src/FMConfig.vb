@@ -37,7 +37,8 @@ Public Class FMConfig
     Public Sub Save()
         Directory.CreateDirectory(Path.GetDirectoryName(GetFilePath()))
         Using writer As New StreamWriter(GetFilePath())
-            Call New XmlSerializer(GetType(FMConfig)).Serialize(writer, Me)
+            Dim serializer As New XmlSerializer(GetType(FMConfig))
+            serializer.Serialize(writer, Me)
         End Using
     End Sub
 
