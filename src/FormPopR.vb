@@ -11,6 +11,7 @@ Public Class FormPopR
         ' These flags are read only on Load, so the Set methods must run before the form is shown.
         If m_isFusho Then
             ellenixCom.NSFormUtils.SwitchControl(Me.TextBoxReceiveMsg, Me.ButtonOpenMsg)
+            Me.ButtonReply.Enabled = False
         End If
 
         If m_isNores Then
