@@ -57,8 +57,8 @@ Public Class FMUtils
         ' between computers.
         sb.Append(" at: " & Now & LINE_SEP_TEXT)
         sb.Append(" Reply-To: " & FMConfig.getInstance().FMReplyTo & LINE_SEP_TEXT)
-        If options.isFusho Then sb.Append(" Option: 封書" & vbCrLf)
-        If options.isNores Then sb.Append(" Option: 返信不要" & vbCrLf)
+        If options.isFusho Then sb.Append(WriteMessageOptions.IS_FUSHO_TEXT & vbCrLf)
+        If options.isNores Then sb.Append(WriteMessageOptions.IS_NORES_TEXT & vbCrLf)
         sb.Append(" by: zaltaLio " & MY_VERSION & vbCrLf)
         sb.Append(MSG_META_SEP_TEXT)
         sb.Append(msg)

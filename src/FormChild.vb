@@ -280,7 +280,7 @@ Public Class FormChild
                 If config.m_needNotice Then
                     ' Only the last header line in the file is used, so when several messages
                     ' arrive between checks, only the newest one is popped up.
-                    Dim headPoint As Integer = msg.LastIndexOf("=====================================" & vbCrLf)
+                    Dim headPoint As Integer = msg.LastIndexOf(FMUtils.MSG_SEP_TEXT)
                     If headPoint = -1 Then
                         FMUtils.MsgInfo("ファイルが更新されました。：" & config.m_filePath)
                     Else
@@ -288,7 +288,7 @@ Public Class FormChild
                         '    反映中メッセージ表示処理
                         '========================
                         Dim addMsg As String = msg.Substring(headPoint)
-                        Dim tabPoint As Integer = addMsg.IndexOf("-------------------------------------" & vbCrLf)
+                        Dim tabPoint As Integer = addMsg.IndexOf(FMUtils.MSG_META_SEP_TEXT)
                         Dim msgInfo As String
                         Dim msgInfoStrip As String '書式解除
                         Dim msgBody As String
@@ -296,11 +296,11 @@ Public Class FormChild
                             ' Meta info is the text between the end of the header line and the
                             ' start of the separator line. Both marker lengths include the
                             ' trailing CrLf.
-                            msgInfo = addMsg.Substring(("=====================================" & vbCrLf).Length, CInt(tabPoint - ("=====================================" & vbCrLf).Length))
-                            msgBody = addMsg.Substring(CInt(tabPoint + ("-------------------------------------" & vbCrLf).Length))
+                            msgInfo = addMsg.Substring(FMUtils.MSG_SEP_TEXT.Length, CInt(tabPoint - FMUtils.MSG_SEP_TEXT.Length))
+                            msgBody = addMsg.Substring(CInt(tabPoint + FMUtils.MSG_META_SEP_TEXT.Length))
 
                             '追記モード計算
-                            If msgBody.IndexOf("--------------------------------[EOM]" & vbCrLf) > -1 Then msgBody = NSUtils.PickoutBefore(msgBody, "--------------------------------[EOM]" & vbCrLf)
+                            If msgBody.IndexOf(FMUtils.MSG_EOM_TEXT) > -1 Then msgBody = NSUtils.PickoutBefore(msgBody, FMUtils.MSG_EOM_TEXT)
                         Else
                             ' With no separator line there is no meta info. Reply path and both
                             ' options then stay at their defaults.
@@ -322,11 +322,11 @@ Public Class FormChild
                         Dim isFusho As Boolean = False
                         For Each c As String In Split(msgInfo, vbCrLf)
                             ' A line must match exactly, leading space included, to count.
-                            If " Option: 封書".Equals(c) Then isFusho = True
+                            If FMUtils.WriteMessageOptions.IS_FUSHO_TEXT.Equals(c) Then isFusho = True
                         Next
                         Dim isNores As Boolean = False
                         For Each c As String In Split(msgInfo, vbCrLf)
-                            If " Option: 返信不要".Equals(c) Then isNores = True
+                            If FMUtils.WriteMessageOptions.IS_NORES_TEXT.Equals(c) Then isNores = True
                         Next
 
                         ' A new popup opens for every detected change. Show does not block, so
