@@ -103,15 +103,15 @@ Public Class FormChild
 
         '設定に合わせる
         NumericUpDown1.Value = config.m_interval
-        If (config.m_intervalType).Equals(ITVTYP.MIN) Then
+        If config.m_intervalType.Equals(ITVTYP.MIN) Then
             RadioButtonMinutes.Checked = True
             RadioButtonSecond.Checked = False
             RadioButtonNon.Checked = False
-        ElseIf (config.m_intervalType).Equals(ITVTYP.SEC) Then
+        ElseIf config.m_intervalType.Equals(ITVTYP.SEC) Then
             RadioButtonMinutes.Checked = False
             RadioButtonSecond.Checked = True
             RadioButtonNon.Checked = False
-        ElseIf (config.m_intervalType).Equals(ITVTYP.NON) Then
+        ElseIf config.m_intervalType.Equals(ITVTYP.NON) Then
             RadioButtonMinutes.Checked = False
             RadioButtonSecond.Checked = False
             RadioButtonNon.Checked = True
@@ -270,9 +270,9 @@ Public Class FormChild
             Static checkCache As String
             Dim msg As String = NSUtils.ReadText(config.m_filePath, GetEncoding)
 
-            If (IsNothing(checkCache)) Then
+            If IsNothing(checkCache) Then
                 checkCache = msg
-            ElseIf (msg.Equals(checkCache)) Then
+            ElseIf msg.Equals(checkCache) Then
             Else
                 checkCache = msg
                 ' The file is read again here to refresh the view and move the caret to the end.
@@ -290,14 +290,13 @@ Public Class FormChild
                         Dim addMsg As String = msg.Substring(headPoint)
                         Dim tabPoint As Integer = addMsg.IndexOf(FMUtils.MSG_META_SEP_TEXT)
                         Dim msgInfo As String
-                        Dim msgInfoStrip As String '書式解除
                         Dim msgBody As String
                         If tabPoint > -1 Then
                             ' Meta info is the text between the end of the header line and the
                             ' start of the separator line. Both marker lengths include the
                             ' trailing CrLf.
-                            msgInfo = addMsg.Substring(FMUtils.MSG_SEP_TEXT.Length, CInt(tabPoint - FMUtils.MSG_SEP_TEXT.Length))
-                            msgBody = addMsg.Substring(CInt(tabPoint + FMUtils.MSG_META_SEP_TEXT.Length))
+                            msgInfo = addMsg.Substring(FMUtils.MSG_SEP_TEXT.Length, tabPoint - FMUtils.MSG_SEP_TEXT.Length)
+                            msgBody = addMsg.Substring(tabPoint + FMUtils.MSG_META_SEP_TEXT.Length)
 
                             '追記モード計算
                             If msgBody.IndexOf(FMUtils.MSG_EOM_TEXT) > -1 Then msgBody = NSUtils.PickoutBefore(msgBody, FMUtils.MSG_EOM_TEXT)
@@ -348,7 +347,7 @@ Public Class FormChild
             LabelNowOffline.Visible = True
         End If
 
-        If (config.m_intervalType).Equals(ITVTYP.NON) Then
+        If config.m_intervalType.Equals(ITVTYP.NON) Then
             Exit Sub
         End If
         Timer.Enabled = True
@@ -362,7 +361,7 @@ Public Class FormChild
         If config.m_intervalType = ITVTYP.MIN Then
             ' For example, 5 minutes gives 5 * 60 * 1000 = 300000 ms. The up-down range of 1 to 60
             ' keeps this at 3600000 or below, well within Integer.
-            itv = CInt((config.m_interval * 60) * 1000)
+            itv = CInt(config.m_interval * 60 * 1000)
         ElseIf config.m_intervalType = ITVTYP.SEC Then
             itv = CInt(config.m_interval * 1000)
         ElseIf config.m_intervalType = ITVTYP.NON Then

@@ -105,7 +105,6 @@ Public Class FormPopS
         ' 書きこみ先取得
 
         Dim writePath As String = ComboBoxToList.Text
-        writePath = ComboBoxToList.Text
 
         ' 書きこみ先チェック
 
