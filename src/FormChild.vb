@@ -140,23 +140,23 @@ Public Class FormChild
 
     End Sub
 
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyClass.Closing
+    Private Sub FormChild_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyClass.Closing
 
     End Sub
 
     Private Sub ToolStripMenuItemSJ_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemSJ.Click
-        EcnChangeCheck(ENC.Shift_JIS)
+        EncChangeCheck(ENC.Shift_JIS)
         config.m_encMode = ENC.Shift_JIS
         OpenFile()
     End Sub
 
     Private Sub ToolStripMenuItemUTF8_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemUTF8.Click
-        EcnChangeCheck(ENC.UTF8)
+        EncChangeCheck(ENC.UTF8)
         config.m_encMode = ENC.UTF8
         OpenFile()
     End Sub
 
-    Private Sub EcnChangeCheck(selectedEnc As ENC)
+    Private Sub EncChangeCheck(selectedEnc As ENC)
         ' The warning is only shown for non-UTF-8 encodings and only while notices are on.
         If selectedEnc <> ENC.UTF8 Then
             If CheckBoxNeedPopup.Checked Then
@@ -197,7 +197,7 @@ Public Class FormChild
         TimerSetting()
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxNeedPopup.CheckedChanged
+    Private Sub CheckBoxNeedPopup_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxNeedPopup.CheckedChanged
         config.m_needNotice = CheckBoxNeedPopup.Checked
         If CheckBoxNeedPopup.Checked Then
             If config.m_encMode <> ENC.UTF8 Then
@@ -221,7 +221,7 @@ Public Class FormChild
 
     End Sub
 
-    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer.Tick
+    Private Sub Timer_Tick(sender As System.Object, e As System.EventArgs) Handles Timer.Tick
         UpdateCheck()
     End Sub
 
@@ -330,14 +330,14 @@ Public Class FormChild
 
                         ' A new popup opens for every detected change. Show does not block, so
                         ' checking goes on while it is open.
-                        Dim childWindows As New FormPopR()
-                        childWindows.myMDI = myMDI
-                        childWindows.LabelMetaInfo.Text = msgInfo
-                        childWindows.TextBoxReceiveMsg.Text = msgBody
-                        childWindows.SetReplyPath(replyPath)
-                        childWindows.SetIsFusho(isFusho)
-                        childWindows.SetIsNores(isNores)
-                        childWindows.Show()
+                        Dim childWindow As New FormPopR()
+                        childWindow.myMDI = myMDI
+                        childWindow.LabelMetaInfo.Text = msgInfo
+                        childWindow.TextBoxReceiveMsg.Text = msgBody
+                        childWindow.SetReplyPath(replyPath)
+                        childWindow.SetIsFusho(isFusho)
+                        childWindow.SetIsNores(isNores)
+                        childWindow.Show()
                     End If
                 End If
             End If

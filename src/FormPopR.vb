@@ -38,7 +38,7 @@ Public Class FormPopR
         Dim formPopS = New FormPopS
         formPopS.m_SendPath = m_replyPath
         formPopS.myMDI = Me.myMDI
-        formPopS.myOpennerPop = Me
+        formPopS.myOpenerPop = Me
         formPopS.Show()
     End Sub
 

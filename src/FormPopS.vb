@@ -6,7 +6,7 @@ Public Class FormPopS
     Friend myMDI As MDI
     Friend m_SendPath As String
 
-    Friend myOpennerPop As FormPopR
+    Friend myOpenerPop As FormPopR
 
 
     '■■■■■■■■■■ Public Method ■■■■■■■■■■
@@ -21,14 +21,14 @@ Public Class FormPopS
 
 
     '■■■■■■■■■■ イベント ■■■■■■■■■■
-    Private Sub FormSendMsg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormPopS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Load runs after the constructor has blanked the text, so m_SendPath must be set before
         ' the form is shown if it is to prefill the destination.
         ComboBoxToList.Text = m_SendPath
     End Sub
 
     '■■■■■ 終了処理（”Msgを書き込む”フォーム内）■■■■■
-    Private Sub ExitToolsStripMenuItem_Click(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub FormPopS_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         '■■ 現在のグリッドの出力方向の全パスをリスト化する ■■
 
@@ -146,8 +146,8 @@ Public Class FormPopS
         ' OK
 
         FMUtils.WriteMessage(writePath, TextBoxSendMsg.Text, FMUtils.DEFAULT_ENC, writeOpt)
-        If Not IsNothing(myOpennerPop) Then
-            myOpennerPop.Close()
+        If Not IsNothing(myOpenerPop) Then
+            myOpenerPop.Close()
         End If
         Me.Close()
     End Sub
